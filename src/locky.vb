@@ -86,7 +86,7 @@ Public Class locky
         Dim dlsCoID As Integer
         Dim cardno As Integer
         Dim dai As Integer
-        Dim buffer As New StringBuilder()
+        Dim buffer As New StringBuilder(128)
         Dim str1 As String
         Dim etime As String
         Dim lock As String

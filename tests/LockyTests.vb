@@ -59,10 +59,11 @@ Public Class LockyTests
         Field("TextBox1").Text = "107187"
         Field("TextBox2").Text = "15"
         StringAssert.EndsWith("卡流水号：0A1B2C3D4E", Click("Button3"))
-        Assert.AreEqual("0A1B2C3D4EF00", Field("TextBox5").Text)
         Assert.AreEqual("16", Field("TextBox2").Text)
         StringAssert.StartsWith("0A1B2C3D4E 0 1A2B3 010203 ", Card(1))
         StringAssert.EndsWith(" " & Date.Today.AddDays(1).ToString("yyyyMMdd") & "1200 1 15 0", Card(1))
+        Dim fields = Card(1).Split(" "c)
+        Assert.AreEqual("0A1B2C3D4E1A2B3010203" & fields(4) & fields(5) & "1F00", Field("TextBox5").Text)
     End Sub
 
     <TestCase("Button3", "0")>

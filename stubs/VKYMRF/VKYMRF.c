@@ -90,7 +90,7 @@ int ReadCardID_T5557vy(int usbflag, char *guid) {
     return st;
 }
 
-/* carddata is the serial, cardno and dai: at most 15 characters, as the form's buffer holds 16. */
+/* carddata is the serial followed by the guest fields written, packed as in lockinfo. */
 int writeguestcardvy(int usbflag, int dlsCoID, int cardno, int dai, unsigned char llock,
                      const char *etime, const char *lockid, char *carddata) {
     card c;
@@ -107,7 +107,8 @@ int writeguestcardvy(int usbflag, int dlsCoID, int cardno, int dai, unsigned cha
     c.cardno = cardno;
     c.dai = dai;
     write_card(usbflag, &c);
-    snprintf(carddata, 16, "%s%X%02X", serial(&c, usbflag), cardno, dai);
+    snprintf(carddata, 128, "%s%s%s%s%s%d%X%02X", serial(&c, usbflag), c.coid, c.lockid, c.issue,
+             c.expiry, c.llock, cardno, dai);
     return 0;
 }
 
