@@ -39,20 +39,20 @@ Public MustInherit Class FormTest
     ''' <summary>Clicks a button and returns the text of the dialog it opened, or Nothing.</summary>
     Protected Function Click(button As String) As String
         Dim text As String = Nothing
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick,
-            Sub()
-                For Each open As Form In Application.OpenForms
-                    If open IsNot Form Then
-                        text = open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(open)
-                        open.Close()
-                        Exit For
-                    End If
-                Next
-            End Sub
-        timer.Start()
-        CType(Field(button), Button).PerformClick()
-        timer.Dispose()
+        Using timer As New Timer With {.Interval = 50}
+            AddHandler timer.Tick,
+                Sub()
+                    For Each open As Form In Application.OpenForms
+                        If open IsNot Form Then
+                            text = open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(open)
+                            open.Close()
+                            Exit For
+                        End If
+                    Next
+                End Sub
+            timer.Start()
+            CType(Field(button), Button).PerformClick()
+        End Using
         Return text
     End Function
 End Class
