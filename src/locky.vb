@@ -104,8 +104,10 @@ Public Class locky
         ' Gives a 10-digit expiry made of two digits each for year, month, day, hour and minute.
         ' The date comes from DateTimePicker1 and the time from DateTimePicker2.
         etime = Me.DateTimePicker1.Value.toString("yyMMdd") + Me.DateTimePicker2.Value.toString("HHmm")
-        cardno = Convert.ToInt32(ccardno)
-        dlsCoID = Convert.ToInt32(cardchuliu)
+        If Not Integer.TryParse(ccardno, cardno) OrElse Not Integer.TryParse(cardchuliu, dlsCoID) Then
+            MessageBox.Show("发卡流水号和屏蔽前卡标志必须是数字")
+            Exit Sub
+        End If
         clens = cdlscoid.Length
         ' A code must be at least 65536, so it has five or more digits. The form's default of "0"
         ' is rejected here before the device is touched.
@@ -113,7 +115,7 @@ Public Class locky
             MessageBox.Show("酒店标识不对，请在本画面操作第二步")
             Exit Sub
         End If
-        uu2 = Convert.ToInt32(cdlscoid, 10)
+        Integer.TryParse(cdlscoid, uu2)
         If uu2 < 65536 Then
             MessageBox.Show("酒店标识不对，请在本画面操作第二步")
             Exit Sub
@@ -166,7 +168,7 @@ Public Class locky
             MessageBox.Show("酒店标识不对，请在本画面操作第二步")
             Exit Sub
         End If
-        uu2 = Convert.ToInt32(cdlscoid, 10)
+        Integer.TryParse(cdlscoid, uu2)
         If uu2 < 65536 Then
             MessageBox.Show("酒店标识不对，请在本画面操作第二步")
             Exit Sub
@@ -197,7 +199,7 @@ Public Class locky
             MessageBox.Show("酒店标识不对，请在本画面操作第二步")
             Exit Sub
         End If
-        uu2 = Convert.ToInt32(cdlscoid, 10)
+        Integer.TryParse(cdlscoid, uu2)
         If uu2 < 65536 Then
             MessageBox.Show("酒店标识不对，请在本画面操作第二步")
             Exit Sub

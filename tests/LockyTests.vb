@@ -70,19 +70,24 @@ Public Class LockyTests
     <TestCase("Button3", "12345")>
     <TestCase("Button4", "12345")>
     <TestCase("Button5", "12345")>
-    Public Sub AHotelCodeUnder65536IsRefusedBeforeTheCardIsTouched(button As String, code As String)
+    <TestCase("Button3", "1A2B3")>
+    <TestCase("Button4", "1A2B3")>
+    <TestCase("Button5", "1A2B3")>
+    Public Sub AHotelCodeUnder65536OrNotInDecimalIsRefusedBeforeTheCardIsTouched(button As String, code As String)
         Lay(1, DoorCard)
         Field("TextBox1").Text = code
         Assert.AreEqual("酒店标识不对，请在本画面操作第二步", Click(button))
         Assert.AreEqual(DoorCard, Card(1))
     End Sub
 
-    <Test>
-    Public Sub IssuingRefusesALockNumberThatIsNotSixLong()
+    <TestCase("TextBox3", "0102", "锁号必须6位")>
+    <TestCase("TextBox4", "", "发卡流水号和屏蔽前卡标志必须是数字")>
+    <TestCase("TextBox2", "1x", "发卡流水号和屏蔽前卡标志必须是数字")>
+    Public Sub IssuingRefusesWhatCannotGoOnTheCard(box As String, value As String, says As String)
         Lay(1, "0A1B2C3D4E")
         Field("TextBox1").Text = "107187"
-        Field("TextBox3").Text = "0102"
-        StringAssert.StartsWith("锁号必须6位", Click("Button3"))
+        Field(box).Text = value
+        StringAssert.StartsWith(says, Click("Button3"))
         Assert.AreEqual("0A1B2C3D4E", Card(1))
     End Sub
 
