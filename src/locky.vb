@@ -20,7 +20,7 @@ Public Class locky
 
     Declare Function ReadCardID_T5557vy Lib "VKYMRF.dll" (ByVal usbflag As Integer, ByVal guid As StringBuilder) As Integer
     Dim st As Integer
-    Private Sub lockkt_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub locky_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.DateTimePicker1.Value = System.DateTime.Now.AddDays(1)
         Me.DateTimePicker2.Value = System.Convert.ToDateTime("12:00:00")
         Me.TextBox1.Text = "0"
