@@ -92,19 +92,18 @@ Public Class locky
         Dim lock As String
         Dim llock As Integer
         Dim cardchuliu As String
-        Dim ccardno As String
+        Dim cdai As String
         Dim cdlscoid As String
         Dim clens As Integer
-        Dim uu2 As Integer
         usbflag = Me.ComboBox1.SelectedIndex + 1
         cardchuliu = Me.TextBox2.Text
-        ccardno = Me.TextBox4.Text
+        cdai = Me.TextBox4.Text
         lock = Me.TextBox3.Text
         cdlscoid = Me.TextBox1.Text
         ' Gives a 10-digit expiry made of two digits each for year, month, day, hour and minute.
         ' The date comes from DateTimePicker1 and the time from DateTimePicker2.
         etime = Me.DateTimePicker1.Value.toString("yyMMdd") + Me.DateTimePicker2.Value.toString("HHmm")
-        If Not Integer.TryParse(ccardno, cardno) OrElse Not Integer.TryParse(cardchuliu, dlsCoID) Then
+        If Not Integer.TryParse(cdai, dai) OrElse Not Integer.TryParse(cardchuliu, cardno) Then
             MessageBox.Show("发卡流水号和屏蔽前卡标志必须是数字")
             Exit Sub
         End If
@@ -115,8 +114,8 @@ Public Class locky
             MessageBox.Show("酒店标识不对，请在本画面操作第二步")
             Exit Sub
         End If
-        Integer.TryParse(cdlscoid, uu2)
-        If uu2 < 65536 Then
+        Integer.TryParse(cdlscoid, dlsCoID)
+        If dlsCoID < 65536 Then
             MessageBox.Show("酒店标识不对，请在本画面操作第二步")
             Exit Sub
         End If
@@ -133,7 +132,7 @@ Public Class locky
 
         ' The hotel code goes in the dlsCoID slot. The TextBox2 serial is sent modulo 16 (17 sends
         ' 1), and TextBox4 is sent modulo 256 (300 sends 44).
-        st = writeguestcardvy(usbflag, uu2, dlsCoID Mod 16, cardno Mod 256, llock, etime, lock, buffer)
+        st = writeguestcardvy(usbflag, dlsCoID, cardno Mod 16, dai Mod 256, llock, etime, lock, buffer)
         If st = 0 Then
             str1 = buffer.ToString()
             TextBox5.Text = str1
@@ -146,7 +145,7 @@ Public Class locky
             End If
             ' The serial advances only after a successful write. It is stored before the modulo,
             ' so 15 becomes 16 and then sends 0.
-            Me.TextBox2.Text = (dlsCoID + 1).ToString()
+            Me.TextBox2.Text = (cardno + 1).ToString()
             MessageBox.Show("发卡成功！ " & Chr(13) & " 卡流水号：" & cardchuliu)
         Else
             MessageBox.Show("发卡失败，返回值：" & st.ToString())
@@ -160,7 +159,6 @@ Public Class locky
         Dim str1 As String
         Dim cdlscoid As String
         Dim clens As Integer
-        Dim uu2 As Integer
         usbflag = Me.ComboBox1.SelectedIndex + 1
         cdlscoid = Me.TextBox1.Text
         clens = cdlscoid.Length
@@ -168,12 +166,12 @@ Public Class locky
             MessageBox.Show("酒店标识不对，请在本画面操作第二步")
             Exit Sub
         End If
-        Integer.TryParse(cdlscoid, uu2)
-        If uu2 < 65536 Then
+        Integer.TryParse(cdlscoid, dlsCoID)
+        If dlsCoID < 65536 Then
             MessageBox.Show("酒店标识不对，请在本画面操作第二步")
             Exit Sub
         End If
-        st = CardErasevy(usbflag, uu2, buffer)
+        st = CardErasevy(usbflag, dlsCoID, buffer)
         If st = 0 Then
             str1 = buffer.ToString()
             TextBox5.Text = str1
@@ -191,7 +189,6 @@ Public Class locky
         Dim lists, buf, lockid, sta, lens, str, chuliu As String
         Dim cdlscoid As String
         Dim clens As Integer
-        Dim uu2 As Integer
         usbflag = Me.ComboBox1.SelectedIndex + 1
         cdlscoid = Me.TextBox1.Text
         clens = cdlscoid.Length
@@ -199,12 +196,12 @@ Public Class locky
             MessageBox.Show("酒店标识不对，请在本画面操作第二步")
             Exit Sub
         End If
-        Integer.TryParse(cdlscoid, uu2)
-        If uu2 < 65536 Then
+        Integer.TryParse(cdlscoid, dlsCoID)
+        If dlsCoID < 65536 Then
             MessageBox.Show("酒店标识不对，请在本画面操作第二步")
             Exit Sub
         End If
-        st = GetGuestCardinfovy(usbflag, uu2, buffer, infobuff)
+        st = GetGuestCardinfovy(usbflag, dlsCoID, buffer, infobuff)
         If st = 0 Then
             buf = buffer.ToString()
             str = infobuff.ToString()
