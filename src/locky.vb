@@ -186,7 +186,7 @@ Public Class locky
         Dim dlsCoID As Integer
         Dim buffer As New StringBuilder(128)
         Dim infobuff As New StringBuilder(128)
-        Dim lists, buf, lockid, sta, lens, str, chuliu As String
+        Dim llock, buf, lockid, sta, etime, str, chuliu As String
         Dim cdlscoid As String
         Dim clens As Integer
         usbflag = Me.ComboBox1.SelectedIndex + 1
@@ -216,9 +216,9 @@ Public Class locky
             End If
             lockid = str.Substring(0, 6)
             sta = str.Substring(6, 4) + "-" + str.Substring(10, 2) + "-" + str.Substring(12, 2) + " " + str.Substring(14, 2) + ":" + str.Substring(16, 2)
-            lens = str.Substring(18, 4) + "-" + str.Substring(22, 2) + "-" + str.Substring(24, 2) + " " + str.Substring(26, 2) + ":" + str.Substring(28, 2)
-            lists = str.Substring(30, 1)
-            MessageBox.Show("卡数据：" & str & Chr(13) & "卡流水号:" & chuliu & Chr(13) & "锁    号:" & lockid & Chr(13) & "发卡时间:" & sta & Chr(13) & "到期时间:" & lens & Chr(13) & "是否开反锁:" & lists & Chr(13))
+            etime = str.Substring(18, 4) + "-" + str.Substring(22, 2) + "-" + str.Substring(24, 2) + " " + str.Substring(26, 2) + ":" + str.Substring(28, 2)
+            llock = str.Substring(30, 1)
+            MessageBox.Show("卡数据：" & str & Chr(13) & "卡流水号:" & chuliu & Chr(13) & "锁    号:" & lockid & Chr(13) & "发卡时间:" & sta & Chr(13) & "到期时间:" & etime & Chr(13) & "是否开反锁:" & llock & Chr(13))
 
         ElseIf st = -2 Then
             MessageBox.Show("没有读到有效卡片；返回值：" & st.ToString())
