@@ -74,7 +74,6 @@ Public Class locky
         st = ReadCardID_T5557vy(usbflag, dlsbuffer)
         If (st = 0) Then
             str1 = dlsbuffer.ToString
-            str1 = dlsbuffer.ToString
             MsgBox("T5557 GUID :  " & str1)
         Else
             MessageBox.Show("GetID Fails!")
@@ -94,7 +93,6 @@ Public Class locky
         Dim cardchuliu As String
         Dim cdai As String
         Dim cdlscoid As String
-        Dim clens As Integer
         usbflag = Me.ComboBox1.SelectedIndex + 1
         cardchuliu = Me.TextBox2.Text
         cdai = Me.TextBox4.Text
@@ -107,10 +105,9 @@ Public Class locky
             MessageBox.Show("发卡流水号和屏蔽前卡标志必须是数字")
             Exit Sub
         End If
-        clens = cdlscoid.Length
         ' A code must be at least 65536, so it has five or more digits. The form's default of "0"
         ' is rejected here before the device is touched.
-        If clens < 5 Then
+        If cdlscoid.Length < 5 Then
             MessageBox.Show("酒店标识不对，请在本画面操作第二步")
             Exit Sub
         End If
@@ -158,11 +155,9 @@ Public Class locky
         Dim buffer As New StringBuilder(128)
         Dim str1 As String
         Dim cdlscoid As String
-        Dim clens As Integer
         usbflag = Me.ComboBox1.SelectedIndex + 1
         cdlscoid = Me.TextBox1.Text
-        clens = cdlscoid.Length
-        If clens < 5 Then
+        If cdlscoid.Length < 5 Then
             MessageBox.Show("酒店标识不对，请在本画面操作第二步")
             Exit Sub
         End If
@@ -188,11 +183,9 @@ Public Class locky
         Dim infobuff As New StringBuilder(128)
         Dim llock, buf, lockid, sta, etime, str, chuliu As String
         Dim cdlscoid As String
-        Dim clens As Integer
         usbflag = Me.ComboBox1.SelectedIndex + 1
         cdlscoid = Me.TextBox1.Text
-        clens = cdlscoid.Length
-        If clens < 5 Then
+        If cdlscoid.Length < 5 Then
             MessageBox.Show("酒店标识不对，请在本画面操作第二步")
             Exit Sub
         End If
