@@ -100,7 +100,7 @@ Public Class locky
         cdlscoid = Me.TextBox1.Text
         ' Gives a 10-digit expiry made of two digits each for year, month, day, hour and minute.
         ' The date comes from DateTimePicker1 and the time from DateTimePicker2.
-        etime = Me.DateTimePicker1.Value.toString("yyMMdd") + Me.DateTimePicker2.Value.toString("HHmm")
+        etime = Me.DateTimePicker1.Value.ToString("yyMMdd") + Me.DateTimePicker2.Value.ToString("HHmm")
         If Not Integer.TryParse(cdai, dai) OrElse Not Integer.TryParse(cardchuliu, cardno) Then
             MessageBox.Show("发卡流水号和屏蔽前卡标志必须是数字")
             Exit Sub
@@ -123,7 +123,7 @@ Public Class locky
         ' Only the length is checked. Per the message text, the lock number is a 2-digit building,
         ' 2-digit floor and 2-digit room, and it is not the room number.
         If lock.Length <> 6 Then
-            MessageBox.Show("锁号必须6位，并且是数字形式，一般可以在门锁软件中导出或者查询到锁号信息" + Chr(10) + "锁号由楼栋号2位+楼层号2位+房间号2位组成" + Chr(10) + "注意：锁号不是门牌号")
+            MessageBox.Show("锁号必须6位，并且是数字形式，一般可以在门锁软件中导出或者查询到锁号信息" + vbLf + "锁号由楼栋号2位+楼层号2位+房间号2位组成" + vbLf + "注意：锁号不是门牌号")
             Exit Sub
         End If
 
@@ -143,7 +143,7 @@ Public Class locky
             ' The serial advances only after a successful write. It is stored before the modulo,
             ' so 15 becomes 16 and then sends 0.
             Me.TextBox2.Text = (cardno + 1).ToString()
-            MessageBox.Show("发卡成功！ " & Chr(13) & " 卡流水号：" & cardchuliu)
+            MessageBox.Show("发卡成功！ " & vbCr & " 卡流水号：" & cardchuliu)
         Else
             MessageBox.Show("发卡失败，返回值：" & st.ToString())
         End If
@@ -211,7 +211,7 @@ Public Class locky
             sta = str.Substring(6, 4) + "-" + str.Substring(10, 2) + "-" + str.Substring(12, 2) + " " + str.Substring(14, 2) + ":" + str.Substring(16, 2)
             etime = str.Substring(18, 4) + "-" + str.Substring(22, 2) + "-" + str.Substring(24, 2) + " " + str.Substring(26, 2) + ":" + str.Substring(28, 2)
             llock = str.Substring(30, 1)
-            MessageBox.Show("卡数据：" & str & Chr(13) & "卡流水号:" & chuliu & Chr(13) & "锁    号:" & lockid & Chr(13) & "发卡时间:" & sta & Chr(13) & "到期时间:" & etime & Chr(13) & "是否开反锁:" & llock & Chr(13))
+            MessageBox.Show("卡数据：" & str & vbCr & "卡流水号:" & chuliu & vbCr & "锁    号:" & lockid & vbCr & "发卡时间:" & sta & vbCr & "到期时间:" & etime & vbCr & "是否开反锁:" & llock & vbCr)
 
         ElseIf st = -2 Then
             MessageBox.Show("没有读到有效卡片；返回值：" & st.ToString())

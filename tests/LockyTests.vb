@@ -100,7 +100,7 @@ Public Class LockyTests
         Dim shown = Click("Button4")
         For Each line In {"卡流水号:0A1B2C3D4E", "锁    号:010203", "发卡时间:" & issued.ToString("yyyy-MM-dd HH:mm"),
                           "到期时间:" & Date.Today.AddDays(1).ToString("yyyy-MM-dd") & " 12:00", "是否开反锁:1"}
-            StringAssert.Contains(line & Chr(13), shown)
+            StringAssert.Contains(line & vbCr, shown)
         Next
         Assert.AreEqual(Card(1), Field("TextBox5").Text)
     End Sub
@@ -147,6 +147,6 @@ Public Class LockyTests
         CType(Field("ComboBox1"), ComboBox).SelectedIndex = 1
         Field("TextBox1").Text = "107187"
         StringAssert.EndsWith("卡流水号：1B2C3D4E", Click("Button3"))
-        StringAssert.Contains("卡流水号:1B2C3D4E" & Chr(13), Click("Button4"))
+        StringAssert.Contains("卡流水号:1B2C3D4E" & vbCr, Click("Button4"))
     End Sub
 End Class
